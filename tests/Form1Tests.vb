@@ -1,8 +1,6 @@
-Imports System.Diagnostics
 Imports System.Drawing
 Imports System.Threading
 Imports System.Windows.Forms
-Imports WindowsApplication1
 Imports Xunit
 
 ' Drives the real Form1: shown, keys through its KeyPress event, timers ticking on this thread.
