@@ -3,9 +3,9 @@ Public Class Form1
     Dim y As Integer
     Dim x_rocket As Integer
     Dim y_rocket As Integer
-    Dim x_cel As Integer
-    Dim y_cel As Integer
-    Dim skore As Integer
+    Dim x_target As Integer
+    Dim y_target As Integer
+    Dim score As Integer
     Dim Line1 As New Label
     Dim Line2 As New Label
     Dim Line3 As New Label
@@ -50,10 +50,10 @@ Public Class Form1
         ' Hit means the rocket's top-left is within 1 pixel of the target's top-left on both axes,
         ' so x must be 49 to 51 when firing. Firing from (50, 100) scores after 49 ticks, when
         ' y_rocket reaches 51.
-        If (y_cel = y_rocket + 1 Or y_cel = y_rocket Or y_cel = y_rocket - 1) And (x_cel = x_rocket + 1 Or x_cel = x_rocket Or x_cel = x_rocket - 1) Then
+        If (y_target = y_rocket + 1 Or y_target = y_rocket Or y_target = y_rocket - 1) And (x_target = x_rocket + 1 Or x_target = x_rocket Or x_target = x_rocket - 1) Then
             Timer1.Enabled = False
-            skore = skore + 1
-            Label4.Text = skore
+            score = score + 1
+            Label4.Text = score
 
         End If
     End Sub
@@ -152,10 +152,10 @@ Public Class Form1
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        x_cel = 50
-        y_cel = 50
+        x_target = 50
+        y_target = 50
 
-        Line5.Location = New Point(x_cel, y_cel)
+        Line5.Location = New Point(x_target, y_target)
         Line5.Size = New Size(18, 18)
         Line5.BorderStyle = BorderStyle.None
         Line5.BackColor = Color.Green
