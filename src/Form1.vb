@@ -8,9 +8,9 @@ Public Class Form1
     Dim score As Integer
     Dim Line1 As New Label
     Dim Line2 As New Label
-    Dim Line3 As New Label
-    Dim Line4 As New Label
-    Dim Line5 As New Label
+    Dim Square As New Label
+    Dim Rocket As New Label
+    Dim Target As New Label
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         x = 1
@@ -29,13 +29,13 @@ Public Class Form1
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Line4.Location = New Point(x_rocket, y_rocket)
-        Line4.Size = New Size(4, 4)
-        Line4.BorderStyle = BorderStyle.None
-        Line4.BackColor = Color.HotPink
-        Line4.Text = ""
+        Rocket.Location = New Point(x_rocket, y_rocket)
+        Rocket.Size = New Size(4, 4)
+        Rocket.BorderStyle = BorderStyle.None
+        Rocket.BackColor = Color.HotPink
+        Rocket.Text = ""
 
-        Me.Controls.Add(Line4)
+        Me.Controls.Add(Rocket)
 
         ' The box is drawn before this step, so on screen it is one pixel behind y_rocket.
         y_rocket = y_rocket - 1
@@ -64,52 +64,52 @@ Public Class Form1
         If e.KeyChar = "w" Or e.KeyChar = "ц" Then
             ' The square is drawn at the position before this key press, so it lags one step
             ' behind Label1 and Label2.
-            Line3.Location = New Point(x, y)
-            Line3.Size = New Size(15, 15)
-            Line3.BorderStyle = BorderStyle.None
-            Line3.BackColor = Color.Red
-            Line3.Text = ""
+            Square.Location = New Point(x, y)
+            Square.Size = New Size(15, 15)
+            Square.BorderStyle = BorderStyle.None
+            Square.BackColor = Color.Red
+            Square.Text = ""
 
-            Me.Controls.Add(Line3)
+            Me.Controls.Add(Square)
 
             y = y - 1
 
         End If
 
         If e.KeyChar = "s" Or e.KeyChar = "ы" Then
-            Line3.Location = New Point(x, y)
-            Line3.Size = New Size(15, 15)
-            Line3.BorderStyle = BorderStyle.None
-            Line3.BackColor = Color.Red
-            Line3.Text = ""
+            Square.Location = New Point(x, y)
+            Square.Size = New Size(15, 15)
+            Square.BorderStyle = BorderStyle.None
+            Square.BackColor = Color.Red
+            Square.Text = ""
 
-            Me.Controls.Add(Line3)
+            Me.Controls.Add(Square)
 
             y = y + 1
 
         End If
 
         If e.KeyChar = "ф" Or e.KeyChar = "a" Then
-            Line3.Location = New Point(x, y)
-            Line3.Size = New Size(15, 15)
-            Line3.BorderStyle = BorderStyle.None
-            Line3.BackColor = Color.Red
-            Line3.Text = ""
+            Square.Location = New Point(x, y)
+            Square.Size = New Size(15, 15)
+            Square.BorderStyle = BorderStyle.None
+            Square.BackColor = Color.Red
+            Square.Text = ""
 
-            Me.Controls.Add(Line3)
+            Me.Controls.Add(Square)
 
             x = x - 1
 
         End If
 
         If e.KeyChar = "в" Or e.KeyChar = "d" Then
-            Line3.Location = New Point(x, y)
-            Line3.Size = New Size(15, 15)
-            Line3.BorderStyle = BorderStyle.None
-            Line3.BackColor = Color.Red
-            Line3.Text = ""
+            Square.Location = New Point(x, y)
+            Square.Size = New Size(15, 15)
+            Square.BorderStyle = BorderStyle.None
+            Square.BackColor = Color.Red
+            Square.Text = ""
 
-            Me.Controls.Add(Line3)
+            Me.Controls.Add(Square)
 
             x = x + 1
 
@@ -155,13 +155,13 @@ Public Class Form1
         x_target = 50
         y_target = 50
 
-        Line5.Location = New Point(x_target, y_target)
-        Line5.Size = New Size(18, 18)
-        Line5.BorderStyle = BorderStyle.None
-        Line5.BackColor = Color.Green
-        Line5.Text = ""
+        Target.Location = New Point(x_target, y_target)
+        Target.Size = New Size(18, 18)
+        Target.BorderStyle = BorderStyle.None
+        Target.BackColor = Color.Green
+        Target.Text = ""
 
-        Me.Controls.Add(Line5)
+        Me.Controls.Add(Target)
 
     End Sub
 End Class
