@@ -115,7 +115,7 @@ Public Class Form1
 
         End If
 
-        If e.KeyChar = " " Or e.KeyChar = " " Then
+        If e.KeyChar = " " Then
 
             ' Pressing space again restarts the shot from the square's current corner.
             x_rocket = x
